@@ -173,7 +173,7 @@ Partial Class Form2
         '
         Me.HKey.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "Hkey", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.HKey.Location = New System.Drawing.Point(93, 272)
-        Me.HKey.MaxLength = 2
+        Me.HKey.MaxLength = 3
         Me.HKey.Name = "HKey"
         Me.HKey.Size = New System.Drawing.Size(21, 20)
         Me.HKey.TabIndex = 14
