@@ -105,6 +105,30 @@ static pthread_mutex_t lock = PTHREAD_MUTEX_INITIALIZER;
 static int (*previous)(Display *, XErrorEvent *);
 static int failed;
 
+static int on_error(Display *d, XErrorEvent *e)
+{
+    if (d != hdpy)
+        return previous(d, e);
+    failed = 1;
+    return 0;
+}
+
+/* Errors of this connection are caught between trap and untrap, which returns nonzero when one
+ * came; the handler is one per process and Mono's is put back after. */
+static void trap(void)
+{
+    XSync(hdpy, False);
+    failed = 0;
+    previous = XSetErrorHandler(on_error);
+}
+
+static int untrap(void)
+{
+    XSync(hdpy, False);
+    XSetErrorHandler(previous);
+    return failed;
+}
+
 static void *listen_keys(void *unused)
 {
     struct pollfd fd = { ConnectionNumber(hdpy), POLLIN, 0 };
@@ -116,7 +140,11 @@ static void *listen_keys(void *unused)
             XNextEvent(hdpy, &e);
             if (e.type != KeyPress)
                 continue;
+            /* End the grab that the press began, so that the releases of the keys reach the
+             * focused window as they do on Windows. */
+            XUngrabKeyboard(hdpy, e.xkey.time);
             unsigned int mods = e.xkey.state & (ShiftMask | ControlMask | Mod1Mask);
+            trap();
             for (int i = 0; i < HOTKEYS; i++) {
                 if (!keys[i].hwnd || keys[i].code != e.xkey.keycode || keys[i].mods != mods)
                     continue;
@@ -131,19 +159,11 @@ static void *listen_keys(void *unused)
                 m.xclient.data.l[3] = keys[i].fs | (keys[i].vk << 16);
                 XSendEvent(hdpy, keys[i].hwnd, False, 0, &m);
             }
-            XFlush(hdpy);
+            untrap();
         }
         pthread_mutex_unlock(&lock);
     }
     return NULL;
-}
-
-static int on_error(Display *d, XErrorEvent *e)
-{
-    if (d != hdpy)
-        return previous(d, e);
-    failed = 1;
-    return 0;
 }
 
 static KeySym keysym(int vk)
@@ -173,13 +193,9 @@ int RegisterHotKey(void *hwnd, int id, int fs, int vk)
     if (slot >= 0 && sym != NoSymbol) {
         unsigned int mods = (fs & 1 ? Mod1Mask : 0) | (fs & 2 ? ControlMask : 0) | (fs & 4 ? ShiftMask : 0);
         KeyCode code = XKeysymToKeycode(hdpy, sym);
-        XSync(hdpy, False);
-        failed = 0;
-        previous = XSetErrorHandler(on_error);
+        trap();
         XGrabKey(hdpy, code, mods, DefaultRootWindow(hdpy), False, GrabModeAsync, GrabModeAsync);
-        XSync(hdpy, False);
-        XSetErrorHandler(previous);
-        if (!failed) {
+        if (!untrap()) {
             keys[slot].hwnd = (Window)hwnd;
             keys[slot].id = id;
             keys[slot].code = code;
