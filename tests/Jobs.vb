@@ -114,6 +114,7 @@ Public Class Jobs
             Assert.True(Program.WindowShown())
             Program.Tick()
             Program.Xdotool("key shift+ctrl+F6")
+            ' Its window is at the place that the settings give by default, 4, 23.
             Assert.Equal(Color.RosyBrown.ToArgb(), Program.ScreenColor(New Point(4, 23) + corner).ToArgb())
         Finally
             other.Kill()

@@ -33,7 +33,7 @@ Public Class Program
 
     ''' <summary>Lets the timer take a sample of what is on the screen now.</summary>
     Public Shared Sub Tick()
-        Threading.Thread.Sleep(1000)
+        Threading.Thread.Sleep(1500)
     End Sub
 
     Public Shared Sub Xdotool(ByVal args As String)
