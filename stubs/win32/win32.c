@@ -72,17 +72,17 @@ static char *atoms[ATOMS];
 
 uint16_t GlobalAddAtomA(const char *name)
 {
-    int free = -1;
+    int slot = -1;
     for (int i = 0; i < ATOMS; i++) {
         if (atoms[i] && strcmp(atoms[i], name) == 0)
             return 0xC000 + i;
-        if (!atoms[i] && free < 0)
-            free = i;
+        if (!atoms[i] && slot < 0)
+            slot = i;
     }
-    if (free < 0)
+    if (slot < 0)
         return 0;
-    atoms[free] = strdup(name);
-    return 0xC000 + free;
+    atoms[slot] = strdup(name);
+    return 0xC000 + slot;
 }
 
 uint16_t GlobalDeleteAtom(uint16_t atom)
