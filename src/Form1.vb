@@ -220,8 +220,8 @@ Partial Friend Class Form1
         moy2 = moy / ys
         ' Spread from the sum and the sum of squares, so one pass over the pixels is enough. Abs
         ' keeps rounding from making the root negative. Example: 4 pixels 0,0,0,100 give moy=100,
-        ' m2=10000, 10000-100*100/4=7500, sqrt 86.60, /3 = 28.87.
-        m = Math.Sqrt(Math.Abs(m2 - moy * moy / ys)) / (ys - 1)
+        ' m2=10000, 10000-100*100/4=7500, /3 = 2500, sqrt 50.
+        m = Math.Sqrt(Math.Abs(m2 - moy * moy / ys) / (ys - 1))
         fwhmValue = m * msqrt2
         ' The outline is drawn only after sampling, because GetPixel reads this same picture box
         ' and drawing first would count the red pixels.

@@ -119,7 +119,7 @@ Public Class Program
                 squares += bw ^ 2
             Next
         Next
-        Return (Math.Sqrt(Math.Abs(squares - sum * sum / n)) / (n - 1) * (Math.Sqrt(2 * Math.Log(2)) * 2)).ToString("0.00")
+        Return (Math.Sqrt(Math.Abs(squares - sum * sum / n) / (n - 1)) * (Math.Sqrt(2 * Math.Log(2)) * 2)).ToString("0.00")
     End Function
 
     Public ReadOnly Property Shown As String
