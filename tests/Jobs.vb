@@ -19,19 +19,13 @@ Public Class Jobs
     <Fact>
     Public Sub LiveMeasureShowsThePointerAndTheFigureOfItsPixels()
         Using p As New Program()
-            p.Show(Program.Picture(240, 128), At)
+            p.Show(Program.Picture(240, Function(x, y) 128), At)
             p.MoveTo(420, 320)
             Assert.Equal("X: 420, Y: 320, f: 20", p.Ui(Function() p.Form1.Mousepos.Text))
             Assert.Equal("0.00", p.Shown)
             ' Black and white pixels in turn, as many of each: a standard deviation of 127.5 and a bit more
             ' for n - 1, times 2.355.
-            Dim board As New Bitmap(240, 240)
-            For x As Integer = 0 To 239
-                For y As Integer = 0 To 239
-                    board.SetPixel(x, y, If((x + y) Mod 2 = 0, Color.Black, Color.White))
-                Next
-            Next
-            p.Show(board, At)
+            p.Show(Program.Picture(240, Function(x, y) If((x + y) Mod 2 = 0, 0, 255)), At)
             p.MoveTo(421, 321)
             Assert.InRange(CDbl(p.Shown), 300.24, 300.5)
             Dim picture As Bitmap = Program.Picture(240)

@@ -41,12 +41,12 @@ Public Class Program
         Tick()
     End Sub
 
-    ''' <summary>A picture of the test's own: gray levels drawn at random, or one gray.</summary>
-    Public Shared Function Picture(ByVal size As Integer, Optional ByVal uniform As Integer = -1) As Bitmap
+    ''' <summary>A picture of the test's own: gray levels drawn at random, or the shade of each pixel.</summary>
+    Public Shared Function Picture(ByVal size As Integer, Optional ByVal shade As Func(Of Integer, Integer, Integer) = Nothing) As Bitmap
         Dim b As New Bitmap(size, size)
         For x As Integer = 0 To size - 1
             For y As Integer = 0 To size - 1
-                Dim g As Integer = If(uniform < 0, Gray.Next(256), uniform)
+                Dim g As Integer = If(shade Is Nothing, Gray.Next(256), shade(x, y))
                 b.SetPixel(x, y, Color.FromArgb(g, g, g))
             Next
         Next
