@@ -148,7 +148,7 @@ Partial Friend Class Form1
         Dim xs, ys As Integer
         Dim xd, yd As Integer
         Dim fwhmValue As Double
-        Dim ooky As String
+        Dim fwhmText As String
         ' Re-enabling at the end restarts the interval, so each sample starts 300 ms after the
         ' previous one finished.
         Timer1.Enabled = False
@@ -171,11 +171,11 @@ Partial Friend Class Form1
         End If
         Call StretchBlt(adhdc, 0, 0, w, h, dhdc, xd, yd, xs, ys, SRCCOPY)
         fwhmValue = calcfwhm(xd, yd, Fenetre.Value)
-        ooky = fwhmValue.ToString("0.00")
+        fwhmText = fwhmValue.ToString("0.00")
         ' ensure length not larger than 6
-        If Len(ooky) > 6 Then ooky = "---"
+        If Len(fwhmText) > 6 Then fwhmText = "---"
         ' write centered format 
-        Fwhm.Text = Space(6 - Len(ooky)) & ooky
+        Fwhm.Text = Space(6 - Len(fwhmText)) & fwhmText
         jevoussaluemarie()
         Timer1.Enabled = True
     End Sub
