@@ -186,12 +186,12 @@ Partial Friend Class Form1
         Dim maxb As Double
         Dim minb As Double
         Dim m2 As Double
-        Dim xs, ys As Integer
+        Dim xs, n As Integer
         Dim moy As Double
         Dim m As Double
         m2 = 0
         moy = 0
-        ys = 0
+        n = 0
         maxb = 1
         minb = 20000
         fen1 = fen
@@ -211,17 +211,17 @@ Partial Friend Class Form1
                     bw = color1.r * 0.3 + color1.g * 0.6 + color1.b * 0.1
                     If bw < minb Then minb = bw
                     If bw > maxb Then maxb = bw
-                    ys += 1
+                    n += 1
                     moy += bw
                     m2 += bw ^ 2
                 End If
             Next y
         Next x
-        moy2 = moy / ys
+        moy2 = moy / n
         ' Spread from the sum and the sum of squares, so one pass over the pixels is enough. Abs
         ' keeps rounding from making the root negative. Example: 4 pixels 0,0,0,100 give moy=100,
         ' m2=10000, 10000-100*100/4=7500, /3 = 2500, sqrt 50.
-        m = Math.Sqrt(Math.Abs(m2 - moy * moy / ys) / (ys - 1))
+        m = Math.Sqrt(Math.Abs(m2 - moy * moy / n) / (n - 1))
         fwhmValue = m * msqrt2
         ' The outline is drawn only after sampling, because GetPixel reads this same picture box
         ' and drawing first would count the red pixels.
