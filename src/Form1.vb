@@ -229,13 +229,13 @@ Partial Friend Class Form1
         Return fwhmValue
     End Function
     Private Sub drawbox(ByVal fen1 As Short)
-        Dim i As Graphics = PictureBox1.CreateGraphics()
+        Dim g As Graphics = PictureBox1.CreateGraphics()
         If circular.Checked Then
-            i.DrawEllipse(Pens.Red, CSng(w / 2 - fen1), CSng(h / 2 - fen1), 2 * fen1, 2 * fen1)
+            g.DrawEllipse(Pens.Red, CSng(w / 2 - fen1), CSng(h / 2 - fen1), 2 * fen1, 2 * fen1)
         Else
-            i.DrawRectangle(Pens.Red, CSng(w / 2 - fen1), CSng(h / 2 - fen1), 2 * fen1, 2 * fen1)
+            g.DrawRectangle(Pens.Red, CSng(w / 2 - fen1), CSng(h / 2 - fen1), 2 * fen1, 2 * fen1)
         End If
-        i.Dispose()
+        g.Dispose()
 
     End Sub
 
