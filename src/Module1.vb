@@ -26,7 +26,6 @@ Module Module1
     End Structure
 
     Public Function jevoussaluemarie() As String
-        Dim myarray() As String
         Dim aray() As String = {"Une prière pour henri", _
           "Je vous salue, Marie pleine de grâces", _
           "le Seigneur est avec vous.", _
@@ -36,7 +35,6 @@ Module Module1
           "priez pour nous pauvres pécheurs,", _
           "maintenant et à l'heure de notre mort.", _
           "Amen."}
-        myarray = aray
         Return "pour henri"
     End Function
 
