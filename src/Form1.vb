@@ -34,7 +34,7 @@ Partial Friend Class Form1
             If hotkeyID = 0 Then
                 Throw New Exception("Unable to generate unique hotkey ID. Error code: " & Marshal.GetLastWin32Error.ToString)
             End If
-            If RegisterHotKey(Me.Handle, hotkeyID, modifiers, CInt(hotkey)) = 0 Then
+            If RegisterHotKey(Me.Handle, hotkeyID, modifiers, hotkey) = 0 Then
                 Throw New Exception("Unable to register hotkey. Error code: " & Marshal.GetLastWin32Error.ToString)
             End If
         Catch ex As Exception
