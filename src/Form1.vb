@@ -92,8 +92,8 @@ Partial Friend Class Form1
             CLR_INVALID.b = 255
             CLR_INVALID.x = 255
 
-            ' 2*sqrt(2*ln 2) ≈ 2.3548, the Gaussian FWHM-to-sigma ratio, so 28.87 above shows as
-            ' about 67.98.
+            ' 2*sqrt(2*ln 2) ≈ 2.3548, the Gaussian FWHM-to-sigma ratio, so a spread of 28.87
+            ' shows as about 67.98.
             msqrt2 = Math.Sqrt(2 * Math.Log(2)) * 2
             moy2 = 0
             Form2.Visible = False
